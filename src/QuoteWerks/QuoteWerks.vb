@@ -59,4 +59,45 @@ Namespace QuoteWerks
         ReadOnly Property ItemFunctions() As <MarshalAs(UnmanagedType.Interface)> QuoteWerks.ItemFunctions
     End Interface
 
+    ''' <summary>
+    ''' The interface over _Application that callers hold. It shares _Application's Guid, as an
+    ''' embedded coclass interface does.
+    ''' </summary>
+    <ComImport()> _
+    <Guid("A7A843DB-3DCC-41BC-85E4-6B3664BD2EC7")> _
+    <TypeIdentifier()> _
+    Public Interface Application
+        Inherits _Application
+    End Interface
+
+    ''' <summary>
+    ''' Only the members this utility calls. The host's type library was not at hand, so this Guid
+    ''' and the one of ItemFunctions are placeholders, not the host's.
+    ''' </summary>
+    <ComImport()> _
+    <Guid("8469891A-FE11-4EE8-8525-0E8E9CD163E8")> _
+    <TypeIdentifier()> _
+    Public Interface DocFunctions
+        ''' <summary>
+        ''' -1 when no document is open.
+        ''' </summary>
+        Function GetActiveDocumentIndex() As Integer
+
+        Function GetDocumentHeaderValue(ByVal sFieldName As String) As String
+
+        Sub DocumentRecalculate()
+    End Interface
+
+    <ComImport()> _
+    <Guid("837C4C46-3A16-4715-AF74-1BC275A92D6A")> _
+    <TypeIdentifier()> _
+    Public Interface ItemFunctions
+        ''' <summary>
+        ''' Returns the index of the new line.
+        ''' </summary>
+        Function AddLineItemToDocument(ByVal dQtyBase As Double, ByVal sDescription As String, ByVal dCost As Double, ByVal dPrice As Double, ByVal dList As Double, ByVal sPriceModifier As String, ByVal sManufacturer As String, ByVal sManufacturerPartNumber As String, ByVal sVendor As String, ByVal bTaxable As Boolean, ByVal lLineType As qwLineTypeConstants, ByVal lLineAttributes As Integer, ByVal bReserved As Boolean, ByVal lReserved As Integer) As Integer
+
+        Sub LineItemSetValue(ByVal lLineIndex As Integer, ByVal sFieldName As String, ByVal sValue As String)
+    End Interface
+
 End Namespace

@@ -192,4 +192,22 @@ Namespace PelraRen.CynoNex
         End Sub
     End Class
     
+    ''' <summary>
+    ''' Reads its endpoint from the client endpoint for contract CynoNex.IService in the program's
+    ''' App.config.
+    ''' </summary>
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0")>  _
+    Partial Public Class ServiceClient
+        Inherits System.ServiceModel.ClientBase(Of PelraRen.CynoNex.IService)
+        Implements PelraRen.CynoNex.IService
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Function GetActiveProducts() As MyProduct() Implements PelraRen.CynoNex.IService.GetActiveProducts
+            Return MyBase.Channel.GetActiveProducts
+        End Function
+    End Class
 End Namespace
