@@ -53,7 +53,7 @@ Module UI
     End Sub
 
     Function Rows(ByVal form As frmMain) As String()
-        Return form.lstItems.Items.Cast(Of ListViewItem)().Select(Function(item) String.Join(" | ", item.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(s) s.Text))).ToArray()
+        Return form.lstItems.Items.Cast(Of ListViewItem)().Select(Function(item) String.Join(" | ", item.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Take(form.lstItems.Columns.Count).Select(Function(s) s.Text))).ToArray()
     End Function
 
     ''' <summary>

@@ -206,8 +206,19 @@ Namespace PelraRen.CynoNex
             MyBase.New
         End Sub
         
+        ''' <summary>
+        ''' Called on the UI thread. Under Mono the call completes through the thread's
+        ''' SynchronizationContext, which the waiting UI thread can't run, so it may hang until it
+        ''' times out; it is made without one.
+        ''' </summary>
         Public Function GetActiveProducts() As MyProduct() Implements PelraRen.CynoNex.IService.GetActiveProducts
-            Return MyBase.Channel.GetActiveProducts
+            Dim oContext As System.Threading.SynchronizationContext = System.Threading.SynchronizationContext.Current
+            System.Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
+            Try
+                Return MyBase.Channel.GetActiveProducts
+            Finally
+                System.Threading.SynchronizationContext.SetSynchronizationContext(oContext)
+            End Try
         End Function
     End Class
 End Namespace
