@@ -350,10 +350,15 @@ Public Class frmMain
     End Sub
 
     Private Sub PictureBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles picQuoteWerks.Click
+        Const sWebsite As String = "http://www.quotewerks.com/itcommunity.asp?campaign=CynoNexApp"
         Try
-            System.Diagnostics.Process.Start("http://www.quotewerks.com/itcommunity.asp?campaign=CynoNexApp")
+            System.Diagnostics.Process.Start(sWebsite)
         Catch ex As Exception
-
+            ' Mono can't open an address by itself (seen to fail); the desktop's xdg-open can.
+            Try
+                System.Diagnostics.Process.Start("xdg-open", sWebsite)
+            Catch
+            End Try
         End Try
     End Sub
 
