@@ -14,32 +14,32 @@ Public Class AddToDocumentTests
         Return StandIn.Calls.Skip(before).Select(Function(c) c.Replace(n, "LineItemSetValue(n,")).ToArray()
     End Function
 
-    Private Sub UseSettings(ByVal includeFirstPayment As Boolean)
+    ''' <summary>
+    ''' Double-clicks the named row with these settings, while the open document holds these
+    ''' header lines, and returns the calls that QuoteWerks got.
+    ''' </summary>
+    Private Function AddToDocument(ByVal name As String, ByVal includeFirstPayment As Boolean, ByVal ParamArray header() As String) As String()
+        RunQuoteWerks(header)
         My.Settings.PriceModifier = "M35"
         My.Settings.VendorName = "Test Vendor"
         My.Settings.ItemType = "Hardware"
         My.Settings.Taxable = True
         My.Settings.IncludeFirstPayment = includeFirstPayment
-    End Sub
+        Dim calls As String() = Nothing
+        Assert.Empty(WithMainForm(Sub(form) calls = DoubleClick(form, name)))
+        Return calls
+    End Function
 
     <Fact>
     Public Sub AddsAProductAsALineWithTheSettings()
-        RunQuoteWerks()
-        UseSettings(True)
-        Dim calls As String() = Nothing
-        Dim messages = WithMainForm(Sub(form) calls = DoubleClick(form, "Backup Appliance 2TB"))
-        Assert.Empty(messages)
         Assert.Equal({"AddLineItemToDocument(1, Backup Appliance 2TB, 1499.99, 1499.99, 0, M35, Test Vendor, BKP-2TB, Test Vendor, True, qwLineTypeProductService, 0, False, 0)",
                       "LineItemSetValue(n, ItemType, Hardware)",
-                      "SetStatusBarMessage('BKP-2TB' added to the document from CynoNex)"}, calls)
+                      "SetStatusBarMessage('BKP-2TB' added to the document from CynoNex)"}, AddToDocument("Backup Appliance 2TB", True))
     End Sub
 
     <Fact>
     Public Sub AddsAServiceWithTheDocumentsContractDates()
-        RunQuoteWerks("ContractStartDate=01/01/2027", "ContractEndDate=12/31/2027")
-        UseSettings(True)
-        Dim calls As String() = Nothing
-        WithMainForm(Sub(form) calls = DoubleClick(form, "Hosted Exchange Mailbox"))
+        Dim calls = AddToDocument("Hosted Exchange Mailbox", True, "ContractStartDate=01/01/2027", "ContractEndDate=12/31/2027")
         Assert.Equal({"AddLineItemToDocument(1, Hosted Exchange Mailbox, 12.34, 12.34, 0, M35, Test Vendor, HEX-MBX, Test Vendor, True, qwLineTypeProductService, 0, False, 0)",
                       "LineItemSetValue(n, ItemType, Hardware)",
                       "LineItemSetValue(n, RecurringBillingCycle, Monthly)",
@@ -53,10 +53,7 @@ Public Class AddToDocumentTests
 
     <Fact>
     Public Sub AddsAServiceThatFollowsTheDocumentsDatesWhenOneIsMissing()
-        RunQuoteWerks("ContractStartDate=01/01/2027")
-        UseSettings(False)
-        Dim calls As String() = Nothing
-        WithMainForm(Sub(form) calls = DoubleClick(form, "Spam Filtering"))
+        Dim calls = AddToDocument("Spam Filtering", False, "ContractStartDate=01/01/2027")
         Assert.Equal({"LineItemSetValue(n, RecurringBillingCycle, Monthly)",
                       "LineItemSetValue(n, RecurringUseContractDatesFromDocument, 1)",
                       "LineItemSetValue(n, DynamicStorage, <RecurringUseContractDatesFromDocument>1</RecurringUseContractDatesFromDocument>)",

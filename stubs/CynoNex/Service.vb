@@ -1,9 +1,8 @@
 ' Stand-in for the CynoNex web service, which can't be had here. It hosts the program's own
 ' IService contract (src/PelraRen/CynoNex/Reference.vb) over basicHttpBinding at the address that
 ' the client endpoint in the program's App.config points at (this project builds with that file as
-' its own config), and answers
-' GetActiveProducts with the products in a data file, read anew on each call: the file that
-' CYNONEX_PRODUCTS names, else products.xml beside the program.
+' its own config), and answers GetActiveProducts with the products in a data file, read anew on
+' each call: the file that CYNONEX_PRODUCTS names, else products.xml beside the program.
 Imports System.Configuration
 Imports System.IO
 Imports System.Runtime.Serialization
