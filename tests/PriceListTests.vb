@@ -75,7 +75,7 @@ Public Class PriceListTests
         RunQuoteWerks()
         Dim messages = WithMainForm(Sub(form) Assert.Empty(Rows(form)),
                                     Sub(form)
-                                        Dim client = CType(GetType(frmMain).GetField("client", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form), CynoNex.ServiceClient)
+                                        Dim client = CType(GetType(frmMain).GetField("client", Flags).GetValue(form), CynoNex.ServiceClient)
                                         client.Endpoint.Address = New EndpointAddress("http://localhost:1/CynoNex/Service")
                                     End Sub)
         Assert.Equal(1, messages.Count)

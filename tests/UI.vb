@@ -9,7 +9,7 @@ Imports PelraRen
 ''' the user's OK would, and keeps its text.
 ''' </summary>
 Module UI
-    Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+    Friend Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
 
     ''' <summary>
     ''' Makes the main form as My.Application makes it, shows it, runs the steps on it and closes
