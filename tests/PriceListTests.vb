@@ -29,6 +29,11 @@ Public Class PriceListTests
                              form.cmdRefreshCynoNex.PerformClick()
                              Assert.Equal("Backup Appliance 2TB | BKP-2TB | $1299.50 | Hardware", Rows(form)(0))
                              Assert.Equal("3", form.lblCount.Text)
+
+                             ' Whole prices and prices with one decimal digit.
+                             IO.File.WriteAllText(data, original.Replace("1499.9900", "125").Replace("3.5000", "3.5"))
+                             form.cmdRefreshCynoNex.PerformClick()
+                             Assert.Equal({"Backup Appliance 2TB | BKP-2TB | $125.00 | Hardware", AllRows(1), AllRows(2)}, Rows(form))
                          End Sub)
         Finally
             IO.File.WriteAllText(data, original)

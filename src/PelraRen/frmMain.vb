@@ -133,7 +133,9 @@ Public Class frmMain
                 If sPrice <> "0" Then
                     ' Truncates the price to two decimals rather than rounding. For example,
                     ' "12.3456" gives IndexOf(".") = 2, so the first 5 characters are kept and the
-                    ' result is "$12.34".
+                    ' result is "$12.34". Padding first makes "125" give "$125.00" and "3.5" "$3.50".
+                    If sPrice.IndexOf(".") < 0 Then sPrice &= "."
+                    sPrice &= "00"
                     lvi.SubItems(2).Text = "$" & sPrice.Substring(0, sPrice.IndexOf(".") + 3)
                 Else
                     lvi.SubItems(2).Text = "$0.00"
