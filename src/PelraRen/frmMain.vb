@@ -169,7 +169,7 @@ Public Class frmMain
     End Sub
 #End Region
 #Region "Refresh Button"
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRefreshCynoNex.Click
+    Private Sub cmdRefreshCynoNex_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdRefreshCynoNex.Click
 
         FetchFromCynoNex()
 
@@ -200,7 +200,7 @@ Public Class frmMain
     End Sub
 #End Region
 #Region "Show Form"
-    Private Sub Form1_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+    Private Sub frmMain_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
 
         lblStatus.Text = ""
         ' Fetches only when nothing is cached yet.
@@ -351,7 +351,7 @@ Public Class frmMain
         Dialog1.Show()
     End Sub
 
-    Private Sub PictureBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles picQuoteWerks.Click
+    Private Sub picQuoteWerks_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles picQuoteWerks.Click
         Const sWebsite As String = "http://www.quotewerks.com/itcommunity.asp?campaign=CynoNexApp"
         Try
             System.Diagnostics.Process.Start(sWebsite)
