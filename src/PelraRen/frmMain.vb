@@ -164,7 +164,7 @@ Public Class frmMain
             lblCount.Text = lstItems.Items.Count
 
         Catch ex As Exception
-            MsgBox("There was an issue parsing the CynoNex products." & Chr(13) & Chr(10) & ex.Message, MsgBoxStyle.OkOnly, "Error")
+            MsgBox("There was an issue parsing the CynoNex products." & vbCrLf & ex.Message, MsgBoxStyle.OkOnly, "Error")
         End Try
     End Sub
 #End Region
@@ -195,7 +195,7 @@ Public Class frmMain
             End If
 
         Catch ex As Exception
-            MsgBox("There was an issue communicating with CynoNex." & Chr(13) & Chr(10) & ex.Message, MsgBoxStyle.OkOnly, "Error")
+            MsgBox("There was an issue communicating with CynoNex." & vbCrLf & ex.Message, MsgBoxStyle.OkOnly, "Error")
         End Try
     End Sub
 #End Region
@@ -245,7 +245,7 @@ Public Class frmMain
             End If
 
         Catch ex As Exception
-            MsgBox("There was an issue communicating with QuoteWerks." & Chr(13) & Chr(10) & "This utility requires QuoteWerks to be installed and running." & Chr(13) & Chr(10) & ex.Message, MsgBoxStyle.OkOnly, "QuoteWerks Must Be Running to use this utility")
+            MsgBox("There was an issue communicating with QuoteWerks." & vbCrLf & "This utility requires QuoteWerks to be installed and running." & vbCrLf & ex.Message, MsgBoxStyle.OkOnly, "QuoteWerks Must Be Running to use this utility")
 
         End Try
 
@@ -337,7 +337,7 @@ Public Class frmMain
                 QWApp = Nothing
 
             Catch ex As Exception
-                MsgBox("There was an issue communicating with QuoteWerks." & Chr(13) & Chr(10) & ex.Message, MsgBoxStyle.OkOnly, "Error")
+                MsgBox("There was an issue communicating with QuoteWerks." & vbCrLf & ex.Message, MsgBoxStyle.OkOnly, "Error")
             End Try
         End If
     End Sub
