@@ -296,7 +296,7 @@ Public Class frmMain
                     dblPrice = Val(Replace(lstItems.SelectedItems(0).SubItems(2).Text.ToString, "$", ""))
                     strPartNumber = lstItems.SelectedItems(0).SubItems(1).Text.ToString
 
-                    lngLineAttributes = 0
+                    lngLineAttributes = QuoteWerks.qwLineAttributeConstants.qwLineAttributeNone
 
                     intLineIndex = QWApp.ItemFunctions.AddLineItemToDocument(1, strDescription, dblPrice, dblPrice, 0, sPriceModifier, strVendor, strPartNumber, strVendor, blnTaxable, QuoteWerks.qwLineTypeConstants.qwLineTypeProductService, lngLineAttributes, False, 0)
 
@@ -323,7 +323,7 @@ Public Class frmMain
                             QWApp.ItemFunctions.LineItemSetValue(intLineIndex, "RecurringFirstPaymentIncluded", "1")
                         End If
 
-                        QWApp.ItemFunctions.LineItemSetValue(intLineIndex, "LineAttributes", "128")
+                        QWApp.ItemFunctions.LineItemSetValue(intLineIndex, "LineAttributes", CStr(QuoteWerks.qwLineAttributeConstants.qwLineAttributeIsRecurring))
                         ' Recalculates after the recurring fields are set, so the totals include
                         ' them.
                         QWApp.DocFunctions.DocumentRecalculate()
