@@ -97,7 +97,6 @@ Public Class frmMain
         Dim oProduct As CynoNex.MyProduct
         Dim lvi As ListViewItem
         Dim sPrice As String
-        Dim sItemType As String = ""
 
         Try
             ' Searching before any fetch has succeeded leaves the list unchanged.
@@ -119,14 +118,14 @@ Public Class frmMain
                 lvi.SubItems.Add("Price")
                 lvi.SubItems.Add("Recurring")
 
-                lvi.SubItems(0).Text = oProduct.ProductName.ToString
+                lvi.SubItems(0).Text = oProduct.ProductName
                 If oProduct.VendorPartNumber IsNot Nothing Then
-                    lvi.SubItems(1).Text = oProduct.VendorPartNumber.ToString
+                    lvi.SubItems(1).Text = oProduct.VendorPartNumber
                 Else
-                    lvi.SubItems(1).Text = oProduct.ProductName.ToString
+                    lvi.SubItems(1).Text = oProduct.ProductName
                     ' The name is written back into the cached product, so later searches and the
                     ' filter below never see a Nothing part number.
-                    oProduct.VendorPartNumber = oProduct.ProductName.ToString
+                    oProduct.VendorPartNumber = oProduct.ProductName
                 End If
                 sPrice = oProduct.Price.ToString
 
@@ -290,11 +289,11 @@ Public Class frmMain
                     Dim dblPrice As Double
                     Dim strDescription As String
 
-                    strDescription = lstItems.SelectedItems(0).SubItems(0).Text.ToString
+                    strDescription = lstItems.SelectedItems(0).SubItems(0).Text
                     ' Val reads the displayed text after the "$" is stripped, so "$12.34" becomes
                     ' 12.34. This is the truncated value, not the raw service price.
-                    dblPrice = Val(Replace(lstItems.SelectedItems(0).SubItems(2).Text.ToString, "$", ""))
-                    strPartNumber = lstItems.SelectedItems(0).SubItems(1).Text.ToString
+                    dblPrice = Val(Replace(lstItems.SelectedItems(0).SubItems(2).Text, "$", ""))
+                    strPartNumber = lstItems.SelectedItems(0).SubItems(1).Text
 
                     lngLineAttributes = QuoteWerks.qwLineAttributeConstants.qwLineAttributeNone
 
@@ -304,7 +303,7 @@ Public Class frmMain
 
                     ' Compares the product type shown in the fourth column, ignoring case. Only
                     ' services get monthly recurring billing.
-                    If lstItems.SelectedItems(0).SubItems(3).Text.ToString.ToLower = "services" Then
+                    If lstItems.SelectedItems(0).SubItems(3).Text.ToLower = "services" Then
                         QWApp.ItemFunctions.LineItemSetValue(intLineIndex, "RecurringBillingCycle", "Monthly")
 
                         strContractStart = QWApp.DocFunctions.GetDocumentHeaderValue("ContractStartDate")
